@@ -337,7 +337,8 @@ Public Class clsGenericRemote
         Dim tmp As StrucKey = dlg.GetKey(ButtonState.Up)
         ' An empty key means nothing was recorded, and the event is left unchanged.
         If tmp = StrucKey.Empty Then Return False
-        SetEventProperties(TheEvent, tmp.RemoteID, tmp.Button)
+        ' For event IDs above 4 the remote ID is stored as 0, as in ExDoAddNewDef.
+        SetEventProperties(TheEvent, If(TheEvent.EventID > 4, 0, tmp.RemoteID), tmp.Button)
         Return True
     End Function
     Public Shared Sub SetEventProperties(ByRef ToEvent As StrucEvent, ByVal RemoteID As Integer, ByVal Button As GRButtons)

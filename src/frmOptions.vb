@@ -78,10 +78,12 @@ Friend Class frmOptions
 
     Private Sub chkDefsAlwaysActive_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDefsAlwaysActive.CheckedChanged
         clsGenericRemote.mDefinitionsAreAlwaysActive = chkDefsAlwaysActive.Checked
+        Settings.Setting("DefinitionsAreAlwaysActive") = chkDefsAlwaysActive.Checked.ToString
     End Sub
 
     Private Sub chkGetNumberForLastFB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkGetNumberForLastFB.CheckedChanged
         clsGenericRemote.mRestrictExtensionsToLastRemote = chkGetNumberForLastFB.Checked
+        Settings.Setting("RestrictExtensionsToLastRemote") = chkGetNumberForLastFB.Checked.ToString
     End Sub
 
     Private Sub cmdSchließen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSchließen.Click

@@ -19,9 +19,9 @@ Public Module modExtraFunctions
         CType(clsGenericRemote.AdvancedController, IDefinitionControlling).AddDefinition(xDefin, True)
     End Sub
     Public Function GetNumberFromButton(ByVal xButton As GRButtons) As Integer
-        If xButton < GRButtons.D1 Then Return -1
-        If xButton > GRButtons.D0 Then Return -1
-        ' D1 gives 0 and each later member one more. Values outside D1..D0 give -1.
-        Return xButton - GRButtons.D1
+        If xButton < GRButtons.D0 Then Return -1
+        If xButton > GRButtons.D9 Then Return -1
+        ' D0 gives 0 and each later member one more. Values outside D0..D9 give -1.
+        Return xButton - GRButtons.D0
     End Function
 End Module
