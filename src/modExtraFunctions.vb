@@ -12,7 +12,7 @@ Public Module modExtraFunctions
         Dim xDefin As StrucDefinition = CType(clsGenericRemote.AdvancedController, IDefinitionControlling).GetDefinitionWithoutInput()
         If xDefin Is Nothing Then Exit Sub
         'Event festlegen
-        xDefin.Input = New StrucEvent(29, EventID)
+        xDefin.Input = New StrucEvent(clsGenericRemote.MyPluginID, EventID)
         ' For event IDs above 4 the remote ID is stored as 0.
         clsGenericRemote.SetEventProperties(xDefin.Input, If(EventID > 4, 0, Key.RemoteID), Key.Button)
         'Definition hinzufügen
