@@ -167,9 +167,8 @@ Public Class clsGenericRemote
             MyBase.ClearItems()
         End Sub
         Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            Dim TmpRemote As IRemote = DirectCast(Me.Items(index), IRemote)
+            Dim TmpRemote As IRemote = Me.Items(index)
             RemoveHandler TmpRemote.ButtonEvent, AddressOf OnButtonEvent
-            TmpRemote = Nothing
             MyBase.RemoveItem(index)
         End Sub
 #End Region
