@@ -11,7 +11,7 @@ Friend Class frmOptions
 
     End Sub
 
-    Private Sub frmRemotes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call RefreshList()
         ' Setting Checked raises CheckedChanged, which writes the same value back.
         chkDefsAlwaysActive.Checked = clsGenericRemote.mDefinitionsAreAlwaysActive
